@@ -85,8 +85,11 @@ Module Harness
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    ''' <summary>Opens the screen as Sub Main does and waits until Shown has run.</summary>
-    Public Function Start() As mFrmMate2YOSAN_OUT
+    ''' <summary>
+    ''' Opens the screen as Sub Main does, or the one a calling program made, and waits until Shown
+    ''' has run.
+    ''' </summary>
+    Public Function Start(Optional ByVal f As mFrmMate2YOSAN_OUT = Nothing) As mFrmMate2YOSAN_OUT
         gobjCommDB = New clsCommDB
         gobjYOSAN = New clsYOSAN
         gobjTENPO = New clsTENPO
@@ -94,7 +97,7 @@ Module Harness
         gdtbTENPO = New DataTable
         gdtbKISETU = New DataTable
         gDBTable = Nothing
-        Dim f As mFrmMate2YOSAN_OUT = AppMy.Forms.mFrmMate2YOSAN_OUT
+        If f Is Nothing Then f = AppMy.Forms.mFrmMate2YOSAN_OUT
         f.Show()
         Pump(Function() f.CntFP.mcntFPstrL_NAME(1) = "F1")
         Return f
