@@ -21,7 +21,7 @@ Module modMain
     Public gintPrintType As Integer
     Public gstrTXT_head As String = "予算マスタ一覧表"
     Public gstrPGMID As String = "mFrmMate2_YOSAN_Out"
-    Public gstrVER As String = "Ver." & My.Application.Info.Version.ToString()
+    Public gstrVER As String = "Ver." & Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString()
 
     '設定ファイルの写し
     Public gintIni会社 As Integer
