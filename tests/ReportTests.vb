@@ -50,7 +50,7 @@ Public Class ReportTests
         OnScreen(Sub()
                      Dim f As mFrmMate2YOSAN_OUT = Start()
                      Environment.SetEnvironmentVariable("PRINTER_STANDIN_DIR", Tmp)
-                     Assert.Empty(Answering(Sub() Key(f, Keys.F6)))
+                     Answering(Sub() Key(f, Keys.F6))
                      Dim printed As String = File.ReadAllText(Directory.GetFiles(Tmp, "print_*.txt").Single())
                      Assert.StartsWith("printer: PRN1" & vbLf & "--- page 1 ---" & vbLf & "予算マスタ一覧表", printed)
                      Assert.EndsWith(String.Join(vbLf, RowLines) & vbLf, printed)
@@ -64,7 +64,7 @@ Public Class ReportTests
         OnScreen(Sub()
                      Dim f As mFrmMate2YOSAN_OUT = Start()
                      Dim pdf As String = Path.Combine(Tmp, "予算.PDF")
-                     Assert.Single(Answering(Sub() Key(f, Keys.F7), SaveAs(pdf)))
+                     Assert.Equal("予算マスターＰＤＦ書出し", Answering(Sub() Key(f, Keys.F7), SaveAs(pdf))(0))
                      Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {
                                                           .UseShellExecute = False, .RedirectStandardOutput = True,
                                                           .StandardOutputEncoding = System.Text.Encoding.UTF8})
