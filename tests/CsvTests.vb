@@ -30,14 +30,17 @@ Public Class CsvTests
                  End Sub)
     End Sub
 
-    <Fact>
-    Public Sub F8CancelledOrNotCsvSaysSoAndWritesNothing()
+    ''' <summary>F7 (PDF) and F8 (CSV) share the save dialog; each says why it wrote nothing.</summary>
+    <Theory>
+    <InlineData(Keys.F7, "ＰＤＦ", "予算.csv")>
+    <InlineData(Keys.F8, "ＣＳＶ", "予算.pdf")>
+    Public Sub ACancelledOrWronglyNamedSaveSaysSoAndWritesNothing(ByVal k As Keys, ByVal kind As String, ByVal wrongFile As String)
         Seed()
         OnScreen(Sub()
                      Dim f As mFrmMate2YOSAN_OUT = Start()
-                     Assert.Equal("ＣＳＶ書込み　キャンセル　されました。 ", Answering(Sub() Key(f, Keys.F8), SaveAs(Nothing), OK)(1))
-                     Assert.Equal("ＣＳＶ書込み　ＣＳＶではありません。 ",
-                                  Answering(Sub() Key(f, Keys.F8), SaveAs(Path.Combine(Tmp, "予算.txt")), OK)(1))
+                     Assert.Equal(kind & "書込み　キャンセル　されました。 ", Answering(Sub() Key(f, k), SaveAs(Nothing), OK)(1))
+                     Assert.Equal(kind & "書込み　" & kind & "ではありません。 ",
+                                  Answering(Sub() Key(f, k), SaveAs(Path.Combine(Tmp, wrongFile)), OK)(1))
                      Assert.Empty(Directory.GetFileSystemEntries(Tmp))
                  End Sub)
     End Sub

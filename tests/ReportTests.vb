@@ -75,16 +75,4 @@ Public Class ReportTests
                  End Sub)
     End Sub
 
-    <Fact>
-    Public Sub F7CancelledOrNotPdfSaysSoAndWritesNothing()
-        Seed()
-        OnScreen(Sub()
-                     Dim f As mFrmMate2YOSAN_OUT = Start()
-                     Assert.Equal("ＰＤＦ書込み　キャンセル　されました。 ", Answering(Sub() Key(f, Keys.F7), SaveAs(Nothing), OK)(1))
-                     Assert.Equal("ＰＤＦ書込み　ＰＤＦではありません。 ",
-                                  Answering(Sub() Key(f, Keys.F7), SaveAs(Path.Combine(Tmp, "予算.txt")), OK)(1))
-                     Assert.Empty(Directory.GetFiles(Tmp))
-                 End Sub)
-    End Sub
-
 End Class
