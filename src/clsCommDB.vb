@@ -29,7 +29,7 @@ Public Class clsCommDB
     ''' <summary>0 accepted, 1 cancelled, 2 not the expected extension, 9 error.</summary>
     Public mintCSV_Write_Status As Integer
 
-    ''' <summary>Loads the settings from the settings file in mstrPATH.</summary>
+    ''' <summary>Loads the settings from the settings file in mstrPATH; this screen passes no objPara.</summary>
     Public Function pfc共通開始(ByVal objPara As Object) As Boolean
         Try
             Using r As New StreamReader(Path.Combine(mstrPATH, SETTINGS_FILE))
@@ -131,6 +131,7 @@ Public Class clsXml初期設定
     Public Xml端末名称 As String
     Public Xml担当者 As String
     Public Xml複数起動 As String
+    ''' <summary>The database's connection string.</summary>
     Public Xmlオラクル As String
     Public XmlCSV_READ_PATH As String
     Public XmlCSV_READ_PATHLast As String
@@ -142,6 +143,7 @@ Public Class clsXml初期設定
     Public XmlEXCEL_PATH As String
     Public XmlPDF_PATH As String
     Public XmlLOG_PATH As String
+    ''' <summary>The log file's name, in the folder XmlLOG_PATH (relative to the exe's).</summary>
     Public XmlLOG As String
     Public Xml端末Level As String
     Public Xml担当Level As String
