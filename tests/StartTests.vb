@@ -1,3 +1,5 @@
+Imports frmMate2_YOSAN_Out
+
 ''' <summary>Build and start: the screen as Sub Main opens it and F1.</summary>
 Public Class StartTests
 
@@ -5,7 +7,7 @@ Public Class StartTests
     Public Sub StartShowsTheDefaultRangesBudgetsInTheQuerysOrder()
         Seed()
         OnScreen(Sub()
-                     Dim f As frmMate2_YOSAN_Out.mFrmMate2YOSAN_OUT = Start()
+                     Dim f As mFrmMate2YOSAN_OUT = Start()
                      Assert.Equal("予算マスタ出力処理", f.lblTITLE.Text)
                      Assert.Equal({"0", "99999", "0", "99", "0", Format(Now, "yyyy/MM") & "/01", "1", "99"},
                                   {f.txtinPnl1_F.Text, f.txtinPnl1_T.Text, f.txtinPnl2_F.Text, f.txtinPnl2_T.Text,
@@ -22,10 +24,21 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub AMissingSettingsFileOrARefusedDatabaseIsSaidAtStart()
+        OnScreen(Sub()
+                     File.Delete(Path.Combine(AppDir, clsCommDB.SETTINGS_FILE))
+                     Assert.Equal({"プログラム開始できませんでした。強制終了いたします。"}, Answering(Sub() Start(), OK))
+                 End Sub)
+        OnScreen(Sub()
+                     Assert.Equal({"データベースに接続できませんでした。強制終了いたします。"}, Answering(Sub() Start(), OK))
+                 End Sub, Sub(xs) xs.Xmlオラクル = TestDb.Replace("Password=mate", "Password=refused"))
+    End Sub
+
+    <Fact>
     Public Sub F1ClosesTheScreenAndSavesTheOperatorAsFiveDigits()
         Seed()
         OnScreen(Sub()
-                     Dim f As frmMate2_YOSAN_Out.mFrmMate2YOSAN_OUT = Start()
+                     Dim f As mFrmMate2YOSAN_OUT = Start()
                      Key(f, Keys.F1)
                      Assert.False(f.Visible)
                      Assert.False(f.mblnOutFlag)
