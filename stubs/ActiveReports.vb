@@ -161,8 +161,8 @@ Namespace Global.DataDynamics.ActiveReports
         Public Sub Run()
             RaiseEvent DataInitialize(Me, EventArgs.Empty)
             NewPage()
-            Put("ReportHeader")
-            Put("PageHeader")
+            Put(GetType(ReportHeader))
+            Put(GetType(PageHeader))
             Put(GetType(GroupHeader))
             Do
                 Dim e As New FetchEventArgs
@@ -171,7 +171,7 @@ Namespace Global.DataDynamics.ActiveReports
                 Put(GetType(Detail))
             Loop
             Put(GetType(GroupFooter))
-            Put("ReportFooter")
+            Put(GetType(ReportFooter))
             PutPageFooter()
         End Sub
 
@@ -182,19 +182,17 @@ Namespace Global.DataDynamics.ActiveReports
 
         Private Sub Put(ByVal kind As Type)
             For Each sec As Section In Sections.FindAll(Function(s) s.GetType() Is kind)
-                Put(sec.Name)
+                Put(sec)
             Next
         End Sub
 
-        Private Sub Put(ByVal name As String)
-            Dim sec As Section = Sections(name)
-            If sec Is Nothing Then Exit Sub
+        Private Sub Put(ByVal sec As Section)
             Dim footer As Section = Sections("PageFooter")
             If TypeOf sec IsNot PageHeader AndAlso TypeOf sec IsNot PageFooter AndAlso
                mY + sec.Height > Page.Height - Margin - If(footer Is Nothing, 0, footer.Height) Then
                 PutPageFooter()
                 NewPage()
-                Put("PageHeader")
+                Put(GetType(PageHeader))
             End If
             For Each ctl As ReportControl In sec.Controls
                 If Not String.IsNullOrEmpty(ctl.DataField) AndAlso Fields.ContainsKey(ctl.DataField) Then
@@ -217,7 +215,7 @@ Namespace Global.DataDynamics.ActiveReports
             Dim footer As Section = Sections("PageFooter")
             If footer Is Nothing Then Exit Sub
             mY = Page.Height - Margin - footer.Height
-            Put(footer.Name)
+            Put(footer)
         End Sub
     End Class
 
