@@ -289,9 +289,9 @@ Namespace Global.DataDynamics.ActiveReports
 
         ''' <summary>
         ''' The printer stand-in: the pages' text goes to a new file in $PRINTER_STANDIN_DIR, else in
-        ''' the folder printer under the temporary folder. Returns the file's path.
+        ''' the folder printer under the temporary folder.
         ''' </summary>
-        Public Function Print(ByVal printerName As String) As String
+        Public Sub Print(ByVal printerName As String)
             Dim folder As String = Environment.GetEnvironmentVariable("PRINTER_STANDIN_DIR")
             If String.IsNullOrEmpty(folder) Then folder = Path.Combine(Path.GetTempPath(), "printer")
             Directory.CreateDirectory(folder)
@@ -303,8 +303,7 @@ Namespace Global.DataDynamics.ActiveReports
                     w.WriteLine(Pages(i).GetText())
                 Next
             End Using
-            Return file
-        End Function
+        End Sub
     End Class
 
     ''' <summary>Writes a document as a PDF through PDFsharp, in Debian's IPA Gothic font.</summary>

@@ -72,7 +72,7 @@ Namespace Global.cntFkeyPanel86
         End Sub
 
         Public Sub cntFkey_Down_Chk(ByVal intKey As Integer)
-            If intKey >= 0 AndAlso intKey < mcntFPintF_FUNC.Length AndAlso mcntFPintF_FUNC(intKey) Then
+            If mcntFPintF_FUNC(intKey) Then
                 RaiseEvent cntFkey_Down(intKey)
             End If
         End Sub
