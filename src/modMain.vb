@@ -55,7 +55,8 @@ Module modMain
 
     Public Sub Main()
         Application.EnableVisualStyles()
-        Application.Run(My.Forms.mFrmMate2YOSAN_OUT)
+        'Shown modal, as a calling program shows it: Mono's dispose of a closed main form can hang in a picked store combo.
+        My.Forms.mFrmMate2YOSAN_OUT.ShowDialog()
     End Sub
 
 End Module
