@@ -187,7 +187,7 @@ Namespace Global.DataDynamics.ActiveReports
         End Sub
 
         Private Sub Put(ByVal sec As Section)
-            Dim footer As Section = Sections("PageFooter")
+            Dim footer As Section = Sections.Find(Function(s) TypeOf s Is PageFooter)
             If TypeOf sec IsNot PageHeader AndAlso TypeOf sec IsNot PageFooter AndAlso
                mY + sec.Height > Page.Height - Margin - If(footer Is Nothing, 0, footer.Height) Then
                 PutPageFooter()
@@ -212,7 +212,7 @@ Namespace Global.DataDynamics.ActiveReports
         End Sub
 
         Private Sub PutPageFooter()
-            Dim footer As Section = Sections("PageFooter")
+            Dim footer As Section = Sections.Find(Function(s) TypeOf s Is PageFooter)
             If footer Is Nothing Then Exit Sub
             mY = Page.Height - Margin - footer.Height
             Put(footer)
