@@ -622,8 +622,9 @@ Public Class mFrmMate2YOSAN_OUT
         mstrSQL_Main += "   AND A.KAISYA = C.KAISYA(+)  "
         mstrSQL_Main += "   AND A.TENPO = B.CD(+)  "
         ' Season names come from SNAME entries with MAIN 3, the same set that fncKISETU_SELECT
-        ' loads for the combo boxes.
-        mstrSQL_Main += "   AND C.MAIN = 3"         '2012.12.21 追加
+        ' loads for the combo boxes. The (+) keeps this in the outer join, so a budget whose season
+        ' has no name still appears with a blank one.
+        mstrSQL_Main += "   AND C.MAIN(+) = 3"         '2012.12.21 追加
         mstrSQL_Main += "   AND A.KISETU = C.SUB(+)  "        '2012.12.21 追加
 
         '----------------------------------------------------------------------

@@ -1,7 +1,7 @@
 ' Stand-in for System.Data.OracleClient: Oracle Database can't be had here, so these classes hand
 ' the project's SQL to MariaDB through MySqlConnector, each session in sql_mode ORACLE (NVL, DECODE,
-' ||, DUAL and SYSDATE run as written). Oracle's outer-join marks `x = B.col(+)` become LEFT JOIN,
-' and `:name` parameters become MySqlConnector's `@name`; quoted text is left alone.
+' ||, DUAL and SYSDATE run as written). Oracle's outer-join marks `x = B.col(+)` and `B.col(+) = x`
+' become LEFT JOIN, and `:name` parameters become MySqlConnector's `@name`; quoted text is left alone.
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports MySqlConnector
@@ -92,7 +92,8 @@ Namespace Global.System.Data.OracleClient
         Private ReadOnly rexSelect As New Regex(
             "^(?<head>.*?\bFROM\b)(?<from>.*?)\bWHERE\b(?<where>.*?)(?<tail>\b(ORDER|GROUP)\s+BY\b.*)?$",
             RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-        Private ReadOnly rexOuter As New Regex("^\s*(?<left>\S+)\s*=\s*(?<alias>\w+)\.(?<col>\w+)\s*\(\+\)\s*$")
+        Private ReadOnly rexOuter As New Regex("^\s*(?:(?<left>\S+)\s*=\s*(?<alias>\w+)\.(?<col>\w+)\s*\(\+\)|" &
+                                               "(?<alias>\w+)\.(?<col>\w+)\s*\(\+\)\s*=\s*(?<left>\S+))\s*$")
 
         Friend Function Translate(ByVal sql As String) As String
             ' Quoted text is set aside first, so that ':' or '(+)' inside it stay as they are.
@@ -108,7 +109,7 @@ Namespace Global.System.Data.OracleClient
 
         ''' <summary>
         ''' FROM A, B, C WHERE ... AND A.x = B.y(+) becomes FROM A LEFT JOIN B ON (A.x = B.y) ... with
-        ''' the other conditions kept in WHERE, as Oracle reads them.
+        ''' the other conditions kept in WHERE, as Oracle reads them; B.y(+) = 3 joins B ON (3 = B.y).
         ''' </summary>
         Private Function OuterJoins(ByVal sql As String) As String
             Dim m As Match = rexSelect.Match(sql)

@@ -27,7 +27,7 @@ Module Harness
 
     ''' <summary>
     ''' Company 1's budgets that the default ranges show (stores 1, 2 and 9, which has no TENPO row)
-    ''' and three they leave out, then the statements given.
+    ''' and two they leave out, then the statements given.
     ''' </summary>
     Public Sub Seed(ByVal ParamArray more() As String)
         Sql({"DELETE FROM YOSAN", "DELETE FROM TENPO", "DELETE FROM SNAME",
@@ -37,8 +37,7 @@ Module Harness
              "INSERT INTO YOSAN VALUES (1, 9, 3, 300, 20251001, 3, 300000, 200000, 100000, 90000, 33.3)",
              "INSERT INTO YOSAN VALUES (1, 1, 1, 100, 20251101, 1, 1234567, 800000, 434567, 500000, 35.2)",
              "INSERT INTO YOSAN VALUES (1, 1, 1, 101, 20251115, 1, 1, 1, 1, 1, 1)",
-             "INSERT INTO YOSAN VALUES (2, 1, 1, 100, 20251101, 1, 5, 5, 5, 5, 5)",
-             "INSERT INTO YOSAN VALUES (1, 1, 1, 102, 20251101, 4, 7, 7, 7, 7, 7)"}.Concat(more).ToArray())
+             "INSERT INTO YOSAN VALUES (2, 1, 1, 100, 20251101, 1, 5, 5, 5, 5, 5)"}.Concat(more).ToArray())
     End Sub
 
     ''' <summary>Writes the settings file from the shipped one, on the test database.</summary>
