@@ -133,10 +133,12 @@ Public Class mFrmMate2YOSAN_OUT
         gstrAPL_PATH = Application.StartupPath
         gobjCommDB.mstrPATH = gstrAPL_PATH
 
-        ' If common start-up or the database open fails, Load stops after the message and nothing
-        ' below runs.
+        ' If common start-up or the database open fails, the screen closes after the message, without
+        ' FormClosed's save of the settings that Load has not copied yet.
         If gobjCommDB.pfc共通開始(Nothing) = False Then
             MsgBox("プログラム開始できませんでした。強制終了いたします。")
+            RemoveHandler Me.FormClosed, AddressOf mFrmYOSAN_OUT_FormClosed
+            Me.Close()
             Exit Sub
         End If
 
@@ -144,6 +146,8 @@ Public Class mFrmMate2YOSAN_OUT
         If mcnnMate.State = ConnectionState.Closed Then
             If gobjCommDB.pfcDBOpen() = False Then
                 MsgBox("データベースに接続できませんでした。強制終了いたします。")
+                RemoveHandler Me.FormClosed, AddressOf mFrmYOSAN_OUT_FormClosed
+                Me.Close()
                 Exit Sub
             End If
         Else

@@ -86,7 +86,7 @@ Module Harness
 
     ''' <summary>
     ''' Opens the screen as Sub Main does, or the one a calling program made, and waits until Shown
-    ''' has run.
+    ''' has run or the screen has closed.
     ''' </summary>
     Public Function Start(Optional ByVal f As mFrmMate2YOSAN_OUT = Nothing) As mFrmMate2YOSAN_OUT
         gobjCommDB = New clsCommDB
@@ -98,7 +98,7 @@ Module Harness
         gDBTable = Nothing
         If f Is Nothing Then f = AppMy.Forms.mFrmMate2YOSAN_OUT
         f.Show()
-        Pump(Function() f.CntFP.mcntFPstrL_NAME(1) = "F1")
+        Pump(Function() f.CntFP.mcntFPstrL_NAME(1) = "F1" OrElse Not f.Visible)
         Return f
     End Function
 

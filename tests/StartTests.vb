@@ -28,10 +28,18 @@ Public Class StartTests
     Public Sub AMissingSettingsFileOrARefusedDatabaseIsSaidAtStart()
         OnScreen(Sub()
                      File.Delete(Path.Combine(AppDir, clsCommDB.SETTINGS_FILE))
-                     Assert.Equal({"プログラム開始できませんでした。強制終了いたします。"}, Answering(Sub() Start(), OK))
+                     Dim f As mFrmMate2YOSAN_OUT = Nothing
+                     Assert.Equal({"プログラム開始できませんでした。強制終了いたします。"}, Answering(Sub() f = Start(), OK))
+                     Assert.False(f.Visible)
+                     Assert.False(File.Exists(Path.Combine(AppDir, clsCommDB.SETTINGS_FILE)))
                  End Sub)
+        ' The screen closes without saving settings it never copied.
         OnScreen(Sub()
-                     Assert.Equal({"データベースに接続できませんでした。強制終了いたします。"}, Answering(Sub() Start(), OK))
+                     Dim saved As String = File.ReadAllText(Path.Combine(AppDir, clsCommDB.SETTINGS_FILE))
+                     Dim f As mFrmMate2YOSAN_OUT = Nothing
+                     Assert.Equal({"データベースに接続できませんでした。強制終了いたします。"}, Answering(Sub() f = Start(), OK))
+                     Assert.False(f.Visible)
+                     Assert.Equal(saved, File.ReadAllText(Path.Combine(AppDir, clsCommDB.SETTINGS_FILE)))
                  End Sub, Sub(xs) xs.Xmlオラクル = TestDb.Replace("Password=mate", "Password=refused"))
     End Sub
 
