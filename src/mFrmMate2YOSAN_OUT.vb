@@ -1097,7 +1097,7 @@ Public Class mFrmMate2YOSAN_OUT
             Handles dgvBody.CellContentClick
 
         'ボタンがクリックされたか調べる
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso TypeOf dgvBody.Columns(0) Is DataGridViewButtonColumn Then
             Call subOutData_Set()
         End If
     End Sub

@@ -126,6 +126,9 @@ Public Class SearchTests
                          Assert.Equal("予算マスタ検索（　一覧表示　）", f.lblTITLE.Text)
                          Assert.Equal({True, False}, {f.CntFP.mcntFPintF_FUNC(12), f.CntFP.mcntFPintF_FUNC(5)})
                          f.dgvBody.CurrentCell = f.dgvBody.Rows(1).Cells(0)
+                         ' A single click on the first column is no choice: there is no button column.
+                         Raise(f.dgvBody, "OnCellContentClick", New DataGridViewCellEventArgs(0, 1))
+                         Assert.Equal({"False", "True"}, {CStr(f.mblnOutFlag), CStr(f.Visible)})
                          choose(f)
                          Assert.Equal({"True", "2", "駅前店", "False"}, {CStr(f.mblnOutFlag), CStr(f.mlngOutCD), f.mstrOutNM, CStr(f.Visible)})
                      Next
