@@ -580,6 +580,19 @@ Public Class mFrmMate2YOSAN_OUT
         If Me.txtinPnl4_F.Text = Nothing Then
             Me.txtinPnl4_F.Text = "0"
         End If
+        If Me.txtinPnl1_T.Text = Nothing Then
+            Me.txtinPnl1_T.Text = "99999"
+        End If
+        If Me.txtinPnl2_T.Text = Nothing Then
+            Me.txtinPnl2_T.Text = "99"
+        End If
+        If Me.txtinPnl3_T.Text = Nothing Then
+            Me.txtinPnl3_T.Text = Mid(CStr(gintSTART_Date), 1, 4) + "/" _
+                                + Mid(CStr(gintSTART_Date), 5, 2) + "/01"
+        End If
+        If Me.txtinPnl4_T.Text = Nothing Then
+            Me.txtinPnl4_T.Text = "99"
+        End If
         mlngCond1_From = CLng(Me.txtinPnl1_F.Text)
         mlngCond1_To = CLng(Me.txtinPnl1_T.Text)
         mlngCond2_From = CLng(Me.txtinPnl2_F.Text)

@@ -61,8 +61,10 @@ Public Class SearchTests
                      Key(f, Keys.F11)
                      Assert.Equal({"1", "2"}, From r As DataGridViewRow In f.dgvBody.Rows Select CStr(r.Cells(0).FormattedValue))
                      f.txtinPnl2_F.Text = "2"
+                     f.txtinPnl1_T.Text = ""
                      f.cmdSearch.PerformClick()
                      Assert.Equal({"2"}, From r As DataGridViewRow In f.dgvBody.Rows Select CStr(r.Cells(0).FormattedValue))
+                     Assert.Equal("99999", f.txtinPnl1_T.Text)
                      f.txtinPnl1_F.Text = "3"
                      Assert.Equal({"対象データは見つかりませんでした"}, Answering(Sub() Key(f, Keys.F11), OK))
                      Assert.False(f.dgvBody.Visible)
