@@ -1431,6 +1431,9 @@ Public Class mFrmMate2YOSAN_OUT
 
     Private Sub txtinPnl1_F_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl1_F.LostFocus
         Dim outNM As String = Nothing
+        If Me.txtinPnl1_F.Text = Nothing Then
+            Me.txtinPnl1_F.Text = "0"
+        End If
         ' This runs on LostFocus despite its name, so the store name label follows whatever code
         ' was typed.
         Call fncTENPO_GetNM(CInt(Me.txtinPnl1_F.Text), outNM)
@@ -1466,6 +1469,9 @@ Public Class mFrmMate2YOSAN_OUT
         Dim outNM As String = Nothing
         Dim i_F As Integer
         Dim i_T As Integer
+        If Me.txtinPnl1_T.Text = Nothing Then
+            Me.txtinPnl1_T.Text = "99999"
+        End If
         Call fncTENPO_GetNM(CInt(Me.txtinPnl1_T.Text), outNM)
         Me.txtinPnl1_T.Text = Me.txtinPnl1_T.Text
         lblinPnl1_T.Text = outNM
@@ -1507,6 +1513,9 @@ Public Class mFrmMate2YOSAN_OUT
     Private Sub txtinPnl2_F_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl2_F.LostFocus
         Dim i_CD As Integer
         Dim outNM As String = Nothing
+        If Me.txtinPnl2_F.Text = Nothing Then
+            Me.txtinPnl2_F.Text = "0"
+        End If
         ' The box holds the code 1 to 3, but fncKUBN_GetNM takes a list index, hence the minus
         ' one. Typing 2 gives index 1, code 2 and 仕入先予算. Any other code matches no Case, so i_CD
         ' stays 0 and the box is rewritten to 0 with an empty label.
@@ -1544,8 +1553,13 @@ Public Class mFrmMate2YOSAN_OUT
         Dim outNM As String = Nothing
         Dim i_F As Integer
         Dim i_T As Integer
-        ' This uses the same code-to-index shift as the From box. After the rewrite, From greater
-        ' than To only raises message 16,16 and does not stop a search.
+        If Me.txtinPnl2_T.Text = Nothing Then
+            Me.txtinPnl2_T.Text = "99"
+        End If
+        ' This uses the same code-to-index shift as the From box, but a code that matches no Case,
+        ' such as the upper bound 99, stays as typed. After the rewrite, From greater than To only
+        ' raises message 16,16 and does not stop a search.
+        i_CD = CInt(Me.txtinPnl2_T.Text)
         Call fncKUBN_GetNM(CInt(Me.txtinPnl2_T.Text) - 1, i_CD, outNM)
         Me.txtinPnl2_T.Text = i_CD
         lblinPnl2_T.Text = outNM
@@ -1589,6 +1603,9 @@ Public Class mFrmMate2YOSAN_OUT
     Private Sub txtinPnl4_F_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl4_F.LostFocus
 
         Dim outNM As String = Nothing
+        If Me.txtinPnl4_F.Text = Nothing Then
+            Me.txtinPnl4_F.Text = "0"
+        End If
         Call fncKISETU_GetNM(CInt(Me.txtinPnl4_F.Text), outNM)
         Me.txtinPnl4_F.Text = Me.txtinPnl4_F.Text
         lblinPnl4_F.Text = outNM
@@ -1621,6 +1638,9 @@ Public Class mFrmMate2YOSAN_OUT
         Dim outNM As String = Nothing
         Dim i_F As Integer
         Dim i_T As Integer
+        If Me.txtinPnl4_T.Text = Nothing Then
+            Me.txtinPnl4_T.Text = "99"
+        End If
         Call fncKISETU_GetNM(CInt(Me.txtinPnl4_T.Text), outNM)
         Me.txtinPnl4_T.Text = Me.txtinPnl4_T.Text
         lblinPnl4_T.Text = outNM

@@ -10,6 +10,8 @@ Public Class SearchTests
         Seed()
         OnScreen(Sub()
                      Dim f As mFrmMate2YOSAN_OUT = Start()
+                     Enter(f.txtinPnl1_F, "")
+                     Assert.Equal({"0", ""}, {f.txtinPnl1_F.Text, f.lblinPnl1_F.Text})
                      Enter(f.txtinPnl1_F, "2")
                      Assert.Equal("駅前店", f.lblinPnl1_F.Text)
                      Pick(f.cboinPnl1_T, 0)
@@ -32,6 +34,9 @@ Public Class SearchTests
                      Assert.Equal({"3", "担当者予算"}, {f.txtinPnl2_F.Text, f.lblinPnl2_F.Text})
                      Assert.Equal({FromPastTo}, Answering(Sub() Enter(f.txtinPnl2_T, "1"), OK))
                      Assert.Equal({"3", "1", "アイテム予算"}, {f.txtinPnl2_F.Text, f.txtinPnl2_T.Text, f.lblinPnl2_T.Text})
+                     ' The upper bound 99 is no code, and stays.
+                     Assert.Empty(Answering(Sub() Enter(f.txtinPnl2_T, "99")))
+                     Assert.Equal({"99", ""}, {f.txtinPnl2_T.Text, f.lblinPnl2_T.Text})
                  End Sub)
     End Sub
 
