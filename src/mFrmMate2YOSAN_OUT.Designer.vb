@@ -274,7 +274,7 @@ Partial Class mFrmMate2YOSAN_OUT
         Me.txtinPnl4_T.NnsMaxByte = CType(2, Short)
         Me.txtinPnl4_T.NnsMaxValue = New Decimal(New Integer() {99, 0, 0, 0})
         Me.txtinPnl4_T.NnsMinValue = New Decimal(New Integer() {0, 0, 0, 0})
-        Me.txtinPnl4_T.NnsMode = NnsTextBox.NnsTextBox.USE_MODE.All
+        Me.txtinPnl4_T.NnsMode = NnsTextBox.NnsTextBox.USE_MODE.Number
         Me.txtinPnl4_T.NnsMsg = ""
         Me.txtinPnl4_T.NnsNextFocus = True
         Me.txtinPnl4_T.NnsOnlyChar = ""
