@@ -313,7 +313,7 @@ Public Class RptYOSAN_Out
     ''' Supplies one gDBTable row per call. With zero rows, the first call ends the report with no
     ''' detail rows.
     ''' </summary>
-    Private Sub Rpt_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
+    Private Sub rptYOSAN_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
         ' mintI starts at zero only on a fresh instance and nothing here resets it, so each print
         ' run needs a new report object.
         If mintI > mintDitailMax - 1 Then

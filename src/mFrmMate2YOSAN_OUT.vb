@@ -1105,7 +1105,7 @@ Public Class mFrmMate2YOSAN_OUT
         Call subOutData_Set()
     End Sub
 
-    Private Sub dgvSIRKRT_CellContentClick(ByVal sender As System.Object, _
+    Private Sub dgvBody_CellContentClick(ByVal sender As System.Object, _
             ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
             Handles dgvBody.CellContentClick
 
@@ -1392,7 +1392,7 @@ Public Class mFrmMate2YOSAN_OUT
 
 #End Region
 
-    Private Sub cboinPnl1_F_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl1_F.SelectionChangeCommitted
+    Private Sub cboinPnl1_F_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl1_F.SelectionChangeCommitted
         Dim wRow As DataRow
         ' SelectedIndex is used as a row index of gdtbTENPO, which relies on the list showing the
         ' table rows in their own order.
@@ -1429,18 +1429,17 @@ Public Class mFrmMate2YOSAN_OUT
         Call SelectNextControl(txtinPnl1_F, True, True, True, True)
     End Sub
 
-    Private Sub txtinPnl1_F_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl1_F.LostFocus
+    Private Sub txtinPnl1_F_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl1_F.LostFocus
         Dim outNM As String = Nothing
         If Me.txtinPnl1_F.Text = Nothing Then
             Me.txtinPnl1_F.Text = "0"
         End If
-        ' This runs on LostFocus despite its name, so the store name label follows whatever code
-        ' was typed.
+        ' On leaving the box, the store name label follows whatever code was typed.
         Call fncTENPO_GetNM(CInt(Me.txtinPnl1_F.Text), outNM)
         Me.txtinPnl1_F.Text = Me.txtinPnl1_F.Text
         lblinPnl1_F.Text = outNM
     End Sub
-    Private Sub cboinPnl1_T_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl1_T.SelectionChangeCommitted
+    Private Sub cboinPnl1_T_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl1_T.SelectionChangeCommitted
         Dim wRow As DataRow
         wRow = gdtbTENPO.Rows(cboinPnl1_T.SelectedIndex)
         txtinPnl1_T.Text = wRow.Item("CD")
@@ -1464,7 +1463,7 @@ Public Class mFrmMate2YOSAN_OUT
         Call SelectNextControl(txtinPnl1_T, True, True, True, True)
     End Sub
 
-    Private Sub txtinPnl1_T_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl1_T.LostFocus
+    Private Sub txtinPnl1_T_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl1_T.LostFocus
 
         Dim outNM As String = Nothing
         Dim i_F As Integer
@@ -1485,7 +1484,7 @@ Public Class mFrmMate2YOSAN_OUT
         End If
 
     End Sub
-    Private Sub cboinPnl2_F_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl2_F.SelectionChangeCommitted
+    Private Sub cboinPnl2_F_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl2_F.SelectionChangeCommitted
         Dim i_CD As Integer
         Dim outNM As String = Nothing
         Call fncKUBN_GetNM(cboinPnl2_F.SelectedIndex, i_CD, outNM)
@@ -1510,7 +1509,7 @@ Public Class mFrmMate2YOSAN_OUT
         Call SelectNextControl(txtinPnl2_F, True, True, True, True)
     End Sub
 
-    Private Sub txtinPnl2_F_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl2_F.LostFocus
+    Private Sub txtinPnl2_F_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl2_F.LostFocus
         Dim i_CD As Integer
         Dim outNM As String = Nothing
         If Me.txtinPnl2_F.Text = Nothing Then
@@ -1523,7 +1522,7 @@ Public Class mFrmMate2YOSAN_OUT
         Me.txtinPnl2_F.Text = i_CD
         lblinPnl2_F.Text = outNM
     End Sub
-    Private Sub cboinPnl2_T_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl2_T.SelectionChangeCommitted
+    Private Sub cboinPnl2_T_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl2_T.SelectionChangeCommitted
         Dim i_CD As Integer
         Dim outNM As String = Nothing
         Call fncKUBN_GetNM(cboinPnl2_T.SelectedIndex, i_CD, outNM)
@@ -1548,7 +1547,7 @@ Public Class mFrmMate2YOSAN_OUT
         Call SelectNextControl(txtinPnl2_T, True, True, True, True)
     End Sub
 
-    Private Sub txtinPnl2_T_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl2_T.LostFocus
+    Private Sub txtinPnl2_T_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl2_T.LostFocus
         Dim i_CD As Integer
         Dim outNM As String = Nothing
         Dim i_F As Integer
@@ -1571,7 +1570,7 @@ Public Class mFrmMate2YOSAN_OUT
             End If
         End If
     End Sub
-    Private Sub cboinPnl4_F_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl4_F.SelectionChangeCommitted
+    Private Sub cboinPnl4_F_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl4_F.SelectionChangeCommitted
         Dim wRow As DataRow
         ' SelectedIndex is used as a row index of gdtbKISETU, in the same way as the store combos.
         wRow = gdtbKISETU.Rows(cboinPnl4_F.SelectedIndex)
@@ -1600,7 +1599,7 @@ Public Class mFrmMate2YOSAN_OUT
         Call SelectNextControl(txtinPnl4_F, True, True, True, True)
     End Sub
 
-    Private Sub txtinPnl4_F_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl4_F.LostFocus
+    Private Sub txtinPnl4_F_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl4_F.LostFocus
 
         Dim outNM As String = Nothing
         If Me.txtinPnl4_F.Text = Nothing Then
@@ -1611,7 +1610,7 @@ Public Class mFrmMate2YOSAN_OUT
         lblinPnl4_F.Text = outNM
     End Sub
 
-    Private Sub cboinPnl4_T_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl4_T.SelectionChangeCommitted
+    Private Sub cboinPnl4_T_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboinPnl4_T.SelectionChangeCommitted
         Dim wRow As DataRow
         wRow = gdtbKISETU.Rows(cboinPnl4_T.SelectedIndex)
         txtinPnl4_T.Text = wRow.Item("SUB")
@@ -1634,7 +1633,7 @@ Public Class mFrmMate2YOSAN_OUT
         End With
         Call SelectNextControl(txtinPnl4_T, True, True, True, True)
     End Sub
-    Private Sub txtinPnl4_T_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl4_T.LostFocus
+    Private Sub txtinPnl4_T_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinPnl4_T.LostFocus
         Dim outNM As String = Nothing
         Dim i_F As Integer
         Dim i_T As Integer
