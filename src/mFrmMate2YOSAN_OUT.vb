@@ -532,8 +532,6 @@ Public Class mFrmMate2YOSAN_OUT
         gobjCommDB.mstrCSV_Write_Filter = "PDFファイル(*.pdf)|*.PDF"
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".PDF"
         Call gobjCommDB.pfcCSV_Write_Main()
-        Dim PDF_Path As String
-        PDF_Path = gobjCommDB.mstrCSV_Write_File_Name
         Sts = gobjCommDB.mintCSV_Write_Status
 
         Select Case Sts
@@ -880,10 +878,8 @@ Public Class mFrmMate2YOSAN_OUT
         Dim wi列 As Integer
         Dim ii As Integer
         Dim xColumnText As System.Windows.Forms.DataGridViewTextBoxColumn
-        Dim xColumnButton As System.Windows.Forms.DataGridViewButtonColumn
 
         xColumnText = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        xColumnButton = New System.Windows.Forms.DataGridViewButtonColumn()
 
         '列クリア
         For wi列 = dgvBody.Columns.Count - 1 To 0 Step -1
@@ -1157,9 +1153,7 @@ Public Class mFrmMate2YOSAN_OUT
         gobjCommDB.mstrCSV_Write_Filter = "CSVファイル(*.csv)|*.CSV"
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".CSV"
         Call gobjCommDB.pfcCSV_Write_Main()
-        Dim CSV_Path As String
         Dim Sts As Integer
-        CSV_Path = gobjCommDB.mstrCSV_Write_File_Name
         Sts = gobjCommDB.mintCSV_Write_Status
 
         Select Case Sts
@@ -1211,7 +1205,6 @@ Public Class mFrmMate2YOSAN_OUT
     '検索項目のタイトル
     Private Function fncCSV_Write_Title() As Boolean
         Dim strTitle As String
-        Dim i As Integer
 
 
         ' These eleven titles follow the SELECT list of subNewSQL_Set in order, because
@@ -1288,8 +1281,6 @@ Public Class mFrmMate2YOSAN_OUT
 
     '店舗マスタ取得
     Private Sub subGetTENPONM()
-        Dim strKey As String
-        strKey = ""
         'テーブル定義
         Dim i_col(0) As DataColumn
 
