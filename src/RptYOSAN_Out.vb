@@ -6,19 +6,19 @@ Public Class RptYOSAN_Out
     Inherits DataDynamics.ActiveReports.ActiveReport
 
     'ページ制御
-    Dim mintI As Integer
+    Dim mintRow As Integer
     ''' <summary>
     ''' Counts formatted detail rows from 1, so the first row is unshaded and the second gets
     ''' WhiteSmoke.
     ''' </summary>
-    Dim i As Integer = 1 '件数
+    Dim mintDetailNo As Integer = 1 '件数
     Dim mintGyo As Integer
     Dim mintDataMax As Integer
     ''' <summary>
     ''' Field initializers run in the constructor, so this count is fixed when the report object is
     ''' created. Rows added to gDBTable afterwards are never printed.
     ''' </summary>
-    Dim mintDitailMax As Integer = gDBTable.Rows.Count
+    Dim mintDetailMax As Integer = gDBTable.Rows.Count
     Dim mintMaxPage As Integer
     Dim mintPage As Integer
     Dim mbln1LinePrint As Boolean
@@ -306,7 +306,7 @@ Public Class RptYOSAN_Out
 
         ' Slot 0 holds the maximum. It is set before the first fetch so that slot 1 can be
         ' compared against it.
-        My.Forms.mFrmMate2YOSAN_OUT.CntFP.mcntFPintPbar(0) = mintDitailMax
+        My.Forms.mFrmMate2YOSAN_OUT.CntFP.mcntFPintPbar(0) = mintDetailMax
     End Sub
 
     ''' <summary>
@@ -314,19 +314,19 @@ Public Class RptYOSAN_Out
     ''' detail rows.
     ''' </summary>
     Private Sub rptYOSAN_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
-        ' mintI starts at zero only on a fresh instance and nothing here resets it, so each print
+        ' mintRow starts at zero only on a fresh instance and nothing here resets it, so each print
         ' run needs a new report object.
-        If mintI > mintDitailMax - 1 Then
+        If mintRow > mintDetailMax - 1 Then
             eArgs.EOF = True
             Exit Sub
         End If
 
-        Dim row As DataRow = gDBTable.Rows(mintI)
+        Dim row As DataRow = gDBTable.Rows(mintRow)
 
         ' The progress bar is advanced only when gintPrintType is not 1.
         If gintPrintType <> 1 Then
-            ' Set before mintI is incremented, so it runs from 0 to the row count minus 1.
-            My.Forms.mFrmMate2YOSAN_OUT.CntFP.mcntFPintPbar(1) = mintI
+            ' Set before mintRow is incremented, so it runs from 0 to the row count minus 1.
+            My.Forms.mFrmMate2YOSAN_OUT.CntFP.mcntFPintPbar(1) = mintRow
             My.Forms.mFrmMate2YOSAN_OUT.CntFP.cntsubFP_Disp(6)
         End If
 
@@ -349,7 +349,7 @@ Public Class RptYOSAN_Out
         ' The margin is passed through as stored, with no numeric formatting.
         Fields("ARITU").Value = CStr(row(10))
 
-        mintI = mintI + 1
+        mintRow = mintRow + 1
         ' EOF must be False explicitly, or the engine stops after this row.
         eArgs.EOF = False
     End Sub
@@ -358,20 +358,17 @@ Public Class RptYOSAN_Out
     End Sub
 
     Private Sub Detail_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles Detail.Format
-        Dim sec As DataDynamics.ActiveReports.Detail = Detail
         ' The backslash splits the bookmark into a parent and a child level. Code A1 gives parent
         ' "(A1)A1" with child "(A1)A1". lblCD holds the current row's code when this event fires.
-        sec.AddBookmark("(" & lblCD.Text & ")" & lblCD.Text & "\(" & lblCD.Text & ")" & lblCD.Text)
+        Detail.AddBookmark("(" & lblCD.Text & ")" & lblCD.Text & "\(" & lblCD.Text & ")" & lblCD.Text)
 
-        ' Left unassigned, this is Color.Empty. The same Detail section is reused for every row,
-        ' so odd rows must be reset explicitly, or WhiteSmoke would carry over from the previous
-        ' row.
-        Dim clrDefault As Color
-        If i Mod 2 = 0 Then
+        ' The same Detail section is reused for every row, so odd rows must be reset explicitly,
+        ' or WhiteSmoke would carry over from the previous row.
+        If mintDetailNo Mod 2 = 0 Then
             Detail.BackColor = Color.WhiteSmoke
         Else
-            Detail.BackColor = clrDefault
+            Detail.BackColor = Color.Empty
         End If
-        i = i + 1
+        mintDetailNo = mintDetailNo + 1
     End Sub
 End Class
