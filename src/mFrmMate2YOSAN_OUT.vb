@@ -1550,7 +1550,7 @@ Public Class mFrmMate2YOSAN_OUT
         ' such as the upper bound 99, stays as typed. After the rewrite, From greater than To only
         ' raises message 16,16 and does not stop a search.
         i_CD = CInt(Me.txtinPnl2_T.Text)
-        Call fncKUBN_GetNM(CInt(Me.txtinPnl2_T.Text) - 1, i_CD, outNM)
+        Call fncKUBN_GetNM(i_CD - 1, i_CD, outNM)
         Me.txtinPnl2_T.Text = i_CD
         lblinPnl2_T.Text = outNM
         i_F = CInt(Me.txtinPnl2_F.Text)
